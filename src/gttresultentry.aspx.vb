@@ -70,6 +70,16 @@ Public Class LabResult_GTTResultEntry
         End Get
     End Property
 
+    ''' <summary>Done by: the lab technicians whose name holds NamePart, as [code, name] pairs.</summary>
+    <WebMethod()>
+    Public Shared Function GetLabTechnicians(ByVal NamePart As String) As List(Of String())
+        Dim Technicians As New List(Of String())
+        For Each Dr As DataRow In New CAS.Domain.LabResultBLL().GetLabTechnician(NamePart, "").Rows
+            Technicians.Add(New String() {Dr("LT_CODE").ToString(), Dr("LTC_DESC").ToString()})
+        Next
+        Return Technicians
+    End Function
+
     Dim DtData As New DataTable()
     Dim _genFun As New GenFunction
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -99,13 +109,13 @@ Public Class LabResult_GTTResultEntry
                 End If
             End If
 
-            LoadRepeater()
             'Get the default lab technician
             Dim DtLabTech As DataTable = New Cylaza.Mediware.CAS.Domain.LabResultBLL().GetDefaultLabTechnician(Session("UserCode").ToString())
             If Not IsNothing(DtLabTech) AndAlso DtLabTech.Rows.Count > 0 Then
                 hidlabtechcode.Value = DtLabTech.Rows(0)("LT_CODE").ToString()
                 txtlabtech.Value = DtLabTech.Rows(0)("LTC_DESC").ToString()
             End If
+            LoadRepeater()
         End If
 
         Dim DtMenuData As DataTable = (New Cylaza.Mediware.CAS.Domain.MenuBLL).GetUserMenuData(Session("HoCode"), Session("UserCode"), Session("UserName"), "LR", "S", "")
@@ -193,7 +203,7 @@ Public Class LabResult_GTTResultEntry
                 If hidlabtechcode.Value <> "" Then
                     Dim DtLabTech As DataTable = New CAS.Domain.LabResultBLL().GetLabTechnician("", hidlabtechcode.Value.Replace("'", "''"))
                     If Not IsNothing(DtLabTech) AndAlso DtLabTech.Rows.Count > 0 Then
-                        txtlabtech.Value = DtLabTech(0)("LTC_DESC").ToString.Trim()
+                        txtlabtech.Value = DtLabTech.Rows(0)("LTC_DESC").ToString.Trim()
                     End If
                 End If
 

@@ -12,7 +12,7 @@ SITE=http://127.0.0.1:8080
 install() {
     local missing="" p
     for p in mono-runtime libmono-system-web4.0-cil libmono-system-web-extensions4.0-cil mono-fastcgi-server4 nginx-light \
-             binutils-mingw-w64-x86-64 postgresql; do
+             binutils-mingw-w64-x86-64 postgresql curl; do
         dpkg -s "$p" >/dev/null 2>&1 || missing="$missing $p"
     done
     if [ -n "$missing" ]; then
@@ -64,8 +64,9 @@ case "${1:-}" in
     test)
         start
         status=0
-        dotnet test tests/Tests.vbproj -nologo -v q || status=$?
+        dotnet test tests/Tests.vbproj -nologo -v q | tee run/test.log || status=$?
         stop
+        sed -nE 's/.*Failed: +([0-9]+), Passed: +([0-9]+).*/\2 passed, \1 failed/p' run/test.log
         exit $status ;;
     *) echo "usage: bash run.sh start|test|stop" >&2; exit 2 ;;
 esac

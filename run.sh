@@ -46,7 +46,7 @@ start() {
     echo $! >run/fastcgi.pid
     nginx -p "$ROOT/run/" -c "$ROOT/host/nginx.conf"
     for _ in $(seq 60); do
-        curl -s -o /dev/null "$SITE/Login.aspx" && break
+        curl -sf -o /dev/null "$SITE/Login.aspx" && break
         sleep 1
     done
     echo "Sign in (users ADMIN, with all rights, and CLERK, with none; hospital H01; lab L01, or L02 without WorkList# and Sample#):"

@@ -26,10 +26,14 @@ Namespace Stubs
                     Context.Session("UserName") = Users.Rows(0)("usc_name")
                     Context.Session("HoCode") = Form("HoCode")
                     Context.Session("LbCode") = Form("LbCode")
-                    Context.Response.Redirect(Context.Request.QueryString("ReturnUrl"), False)
-                    Return
+                    If Context.Request.QueryString("ReturnUrl") <> "" Then
+                        Context.Response.Redirect(Context.Request.QueryString("ReturnUrl"), False)
+                        Return
+                    End If
+                    Message = "<p>Signed in as " & HttpUtility.HtmlEncode(Users.Rows(0)("usc_name")) & ".</p>"
+                Else
+                    Message = "<p>Unknown user.</p>"
                 End If
-                Message = "<p>Unknown user.</p>"
             End If
             Context.Response.Write("<!DOCTYPE html><html><head><title>Sign in</title></head><body><h1>Sign in</h1>" & Message &
                 "<form method=""post""><p>User <input name=""UserCode"" /></p><p>Hospital <input name=""HoCode"" value=""H01"" /></p>" &

@@ -53,7 +53,7 @@ start() {
     echo "  $SITE/Login.aspx"
     echo "The page on each stand-in bill:"
     local bill
-    for bill in 1001 1002 1003 1004 1005 1006; do
+    for bill in 1001 1002 1003 1004 1005 1006 1007; do
         echo "  $SITE/LabResult/GTTResultEntry.aspx?BmcSlno=$bill&bmcCnt=1&PdCode=GTT&Ptype=$([ $bill = 1003 ] && echo VIP || echo General)"
     done
 }

@@ -40,7 +40,7 @@ CREATE TABLE patient (
     sac_alias varchar(10) NOT NULL, -- salutation
     ptc_name varchar(100) NOT NULL,
     ptc_sex char(1) NOT NULL,
-    ptd_dob date NOT NULL
+    ptd_dob date -- NULL where the date of birth is not known
 );
 
 -- Tests; pdn_duration: minutes from the sample to the result.
@@ -85,7 +85,7 @@ CREATE TABLE samplecollection (
     ho_code varchar(10) NOT NULL,
     bmc_slno varchar(20) NOT NULL REFERENCES billmaster,
     bmc_cnt integer NOT NULL,
-    smd_date timestamp NOT NULL
+    smd_date timestamp -- NULL until the sample is collected
 );
 
 CREATE TABLE gttresult (

@@ -280,11 +280,11 @@ Public Class LabResult_GTTResultEntry
                 End With
                 Dim dup As Boolean = False
                 Dim ctrl As Control = rptItems.Controls(rptItems.Controls.Count - 1).Controls(0)
-                If Not DtData.Select("Description='" & CType(ctrl.FindControl("txtdesc"), HtmlInputText).Value.Trim & "' AND Removed=0").Count = 0 And hdnMode.Value = "E" Then
+                If Not DtData.Select("Description='" & CType(ctrl.FindControl("txtdesc"), HtmlInputText).Value.Trim.Replace("'", "''") & "' AND Removed=0").Count = 0 And hdnMode.Value = "E" Then
                     hdnMode.Value = ""
-                    dr = DtData.Select("Description='" & CType(ctrl.FindControl("txtdesc"), HtmlInputText).Value & "'").FirstOrDefault
+                    dr = DtData.Select("Description='" & CType(ctrl.FindControl("txtdesc"), HtmlInputText).Value.Replace("'", "''") & "'").FirstOrDefault
                     dup = True
-                ElseIf DtData.Select("Description='" & CType(ctrl.FindControl("txtdesc"), HtmlInputText).Value.Trim & "'").Count = 0 Or DtData.Select("Description='" & CType(ctrl.FindControl("txtdesc"), HtmlInputText).Value.Trim & "' AND Removed=1").Count > 0 Then
+                ElseIf DtData.Select("Description='" & CType(ctrl.FindControl("txtdesc"), HtmlInputText).Value.Trim.Replace("'", "''") & "'").Count = 0 Or DtData.Select("Description='" & CType(ctrl.FindControl("txtdesc"), HtmlInputText).Value.Trim.Replace("'", "''") & "' AND Removed=1").Count > 0 Then
                     dr = DtData.NewRow()
                     dr("Removed") = 0
                     dr("Saved") = 0
@@ -300,7 +300,7 @@ Public Class LabResult_GTTResultEntry
                 dr("NormalValue") = CType(ctrl.FindControl("txtNormalValue"), HtmlInputText).Value
                 dr("UGResult") = CType(ctrl.FindControl("txtUGResult"), HtmlInputText).Value
                 dr("UGUnit") = CType(ctrl.FindControl("txtUGUnit"), HtmlInputText).Value
-                If DtData.Select("Description='" & CType(ctrl.FindControl("txtdesc"), HtmlInputText).Value.Trim & "'").Count = 0 Or DtData.Select("Description='" & CType(ctrl.FindControl("txtdesc"), HtmlInputText).Value.Trim & "' AND Removed=1").Count > 0 Then
+                If DtData.Select("Description='" & CType(ctrl.FindControl("txtdesc"), HtmlInputText).Value.Trim.Replace("'", "''") & "'").Count = 0 Or DtData.Select("Description='" & CType(ctrl.FindControl("txtdesc"), HtmlInputText).Value.Trim.Replace("'", "''") & "' AND Removed=1").Count > 0 Then
                     If Not dup = True Then
                         DtData.Rows.Add(dr)
                     End If
@@ -405,7 +405,7 @@ Public Class LabResult_GTTResultEntry
                 DivPtno.InnerText = CType(Dtbilldetails.Rows(0)("PT_NO").ToString(), String)
             End If
 
-            If IsNothing(Dtbilldetails.Rows(0)("BMC_IPOP")) = False Then
+            If IsDBNull(Dtbilldetails.Rows(0)("BMC_IPOP")) = False Then
                 If Dtbilldetails.Rows(0)("BMC_IPOP").Trim.Length > 0 Then
                     Dim Ipop As Object = Dtbilldetails.Rows(0)("BMC_IPOP").Trim
                     Select Case Ipop
@@ -444,8 +444,8 @@ Public Class LabResult_GTTResultEntry
             Dim DtDone As DataTable
             DtDone = New CAS.Domain.LabResultBLL().GetSmcSlnoFromSampleCollection(BmcSlno, hidpdcode.Value, BmcCnt, Session("HoCode").ToString)
             If Not IsNothing(DtDone) AndAlso DtDone.Rows.Count > 0 Then
-                DivSampleNo.InnerText = IIf(IsDBNull(DtDone.Rows(0)("SMC_SLNO").ToString()) = False, DtDone.Rows(0)("SMC_SLNO"), "")
-                DivSampleTime.InnerText = IIf(IsDBNull(DtDone.Rows(0)("Elapsetime").ToString()) = False, DtDone.Rows(0)("Elapsetime"), "")
+                DivSampleNo.InnerText = IIf(IsDBNull(DtDone.Rows(0)("SMC_SLNO")) = False, DtDone.Rows(0)("SMC_SLNO"), "")
+                DivSampleTime.InnerText = IIf(IsDBNull(DtDone.Rows(0)("Elapsetime")) = False, DtDone.Rows(0)("Elapsetime"), "")
                 ActElapsetime = IIf(IsDBNull(DtDone.Rows(0)("ActElapsetime")) = False, DtDone.Rows(0)("ActElapsetime"), 0)
                 Pdn_Duration = IIf(IsDBNull(DtDone.Rows(0)("Pdn_Duration")) = False, DtDone.Rows(0)("Pdn_Duration"), 0)
                 If Pdn_Duration > 0 Then
@@ -460,13 +460,13 @@ Public Class LabResult_GTTResultEntry
 
             End If
 
-            If IsDBNull(Dtbilldetails.Rows(0)("PTN_YEARAGE")) = False And Dtbilldetails.Rows(0)("PTN_YEARAGE") > 0 Then
+            If IsDBNull(Dtbilldetails.Rows(0)("PTN_YEARAGE")) = False AndAlso Dtbilldetails.Rows(0)("PTN_YEARAGE") > 0 Then
                 Elapsetime1 = Elapsetime1 & Dtbilldetails.Rows(0)("PTN_YEARAGE").ToString() & "Y "
             End If
-            If IsDBNull(Dtbilldetails.Rows(0)("PTN_MONTHAGE")) = False And Dtbilldetails.Rows(0)("PTN_MONTHAGE") > 0 Then
+            If IsDBNull(Dtbilldetails.Rows(0)("PTN_MONTHAGE")) = False AndAlso Dtbilldetails.Rows(0)("PTN_MONTHAGE") > 0 Then
                 Elapsetime1 = Elapsetime1 & Dtbilldetails.Rows(0)("PTN_MONTHAGE").ToString() & "M "
             End If
-            If IsDBNull(Dtbilldetails.Rows(0)("PTN_DAYAGE")) = False And Dtbilldetails.Rows(0)("PTN_DAYAGE") > 0 Then
+            If IsDBNull(Dtbilldetails.Rows(0)("PTN_DAYAGE")) = False AndAlso Dtbilldetails.Rows(0)("PTN_DAYAGE") > 0 Then
                 Elapsetime1 = Elapsetime1 & Dtbilldetails.Rows(0)("PTN_DAYAGE").ToString() & "D"
             End If
 
@@ -559,6 +559,7 @@ Public Class LabResult_GTTResultEntry
                 End If
 
             Catch ex As Exception
+                _genFun.RunScript(Me, "ShowError('Warning','There is an error')", False)
                 _genFun.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " + HttpContext.Current.Request.RawUrl, ex, "", "")
             End Try
         End If

@@ -26,6 +26,12 @@ Public Class PageTests
         Assert.Equal("Chitra Menon", Page.Fields("txtlabtech"))
         Assert.False(Page.Fields.ContainsKey("chkhideresult"))
         Assert.True(Page.Fields.ContainsKey("chkprovisionalresult"))
+
+        ' A patient without a date of birth (no age) and a sample not yet collected (no elapsed time).
+        Page.Load(GttPage.Address("1007"))
+        Assert.Equal("Male/", Page.Text("DivPtAge"))
+        Assert.Equal("S1007", Page.Text("DivSampleNo"))
+        Assert.Equal("", Page.Text("DivSampleTime"))
     End Sub
 
     <Fact>

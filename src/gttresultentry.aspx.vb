@@ -386,7 +386,7 @@ Public Class LabResult_GTTResultEntry
             End If
             DivDate.InnerText = _genFun.GetDateString(Date.Now(), "dd/MM/yyyy")
             If IsNothing(Dtbilldetails.Rows(0)("BMC_CACR")) = False Then
-                Dim billtype As String = CType(Dtbilldetails.Rows(0)("BMC_CACR").ToString.Trim, String)
+                Dim billtype As String = Dtbilldetails.Rows(0)("BMC_CACR").ToString.Trim
                 Select Case billtype
                     Case "C"
                         DivBillType.InnerText = "Cash"
@@ -402,7 +402,7 @@ Public Class LabResult_GTTResultEntry
             End If
 
             If IsNothing(Dtbilldetails.Rows(0)("PT_NO")) = False Then
-                DivPtno.InnerText = CType(Dtbilldetails.Rows(0)("PT_NO").ToString(), String)
+                DivPtno.InnerText = Dtbilldetails.Rows(0)("PT_NO").ToString()
             End If
 
             If IsDBNull(Dtbilldetails.Rows(0)("BMC_IPOP")) = False Then
@@ -433,7 +433,7 @@ Public Class LabResult_GTTResultEntry
             If IsNothing(Dtbilldetails.Rows(0)("DO_CODE").ToString()) = False Then
                 Dim Dtdoc As DataTable = New Cylaza.Mediware.CAS.Domain.DoctorBLL().GetDatatable("A.DO_CODE='" & Dtbilldetails.Rows(0)("DO_CODE").ToString().Replace("'", "''") & "'", "", "", "")
                 If IsNothing(Dtdoc) = False AndAlso Dtdoc.Rows.Count > 0 Then
-                    DivDoctor.InnerText = CType(Dtdoc.Rows(0)("DocName").ToString(), String)
+                    DivDoctor.InnerText = Dtdoc.Rows(0)("DocName").ToString()
                 End If
             End If
 

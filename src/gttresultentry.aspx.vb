@@ -143,12 +143,10 @@ Public Class LabResult_GTTResultEntry
                 lblprovisional.Style.Add("display", "none")
             End If
         End If
-        Dim LabPara As New CAS.Core.LABParameterSettingDTO
         Dim LabRes As New Cylaza.Mediware.CAS.Domain.LabResultBLL
-        Dim GenFun As New GenFunction
-        GenFun.CheckSession()
+        _genFun.CheckSession()
 
-        LabPara = LabRes.GetLabParameter(Session("HoCode"), Session("LbCode"))
+        Dim LabPara As CAS.Core.LABParameterSettingDTO = LabRes.GetLabParameter(Session("HoCode"), Session("LbCode"))
         Dim WRequired As Char
         Dim SRequired As Char
 
@@ -438,7 +436,6 @@ Public Class LabResult_GTTResultEntry
             End If
 
             Dim ActElapsetime As Integer = 0
-            Dim elapsetime As Integer = 0
             Dim Pdn_Duration As Integer = 0
             Dim Elapsetime1 As String = ""
             Dim DtDone As DataTable
@@ -547,8 +544,7 @@ Public Class LabResult_GTTResultEntry
                         Savedata.Add(GtClass)
                     Next
                 End With
-                Dim DtList As New CAS.Core.LabVerificationCheckDTO
-                DtList = New CAS.Domain.LabResultBLL().SaveGTTResultEntry(Savedata)
+                Dim DtList As CAS.Core.LabVerificationCheckDTO = New CAS.Domain.LabResultBLL().SaveGTTResultEntry(Savedata)
                 If DtList.ReturnStatus = "T" Then
                     _genFun.RunScript(Me, "ShowError('Info','Data saved successfully')", False)
                     LoadRepeater()
@@ -585,14 +581,10 @@ Public Class LabResult_GTTResultEntry
         Try
             Dim Dtprint As New DataTable
             Dim LabResult As New CAS.Domain.LabResultBLL
-            Dim dt4 As New DataTable
-            dt4 = LabResult.GetResultVerification("", HttpContext.Current.Session("lbCode"), " and TESTRESULT.PDC_TESTREPTYPE in ('G') and testresult.TSC_PDCODESUB='" & hidpdcode.Value.Trim.Replace("'", "''") & "' and testresult.BMC_CNT='" & Replace(Request("bmcCnt"), "'", "''") & "' ", HttpContext.Current.Session("HoCode"), Request("BmcSlno"), "", False, False, False, "")
+            Dim dt4 As DataTable = LabResult.GetResultVerification("", HttpContext.Current.Session("lbCode"), " and TESTRESULT.PDC_TESTREPTYPE in ('G') and testresult.TSC_PDCODESUB='" & hidpdcode.Value.Trim.Replace("'", "''") & "' and testresult.BMC_CNT='" & Replace(Request("bmcCnt"), "'", "''") & "' ", HttpContext.Current.Session("HoCode"), Request("BmcSlno"), "", False, False, False, "")
             If dt4.Rows.Count > 0 Then
                 Dim DRresult As DataRow
-                Dim counts As Integer = 0
-                Dim blockviewhidden As Integer
-                blockviewhidden = 0
-                blockviewhidden = CType(ViewState("Rights"), DataTable).Select("CMENU_UNIQUEID='ALLOW_TO_VIEW_HIDDEN_RESU'").Count
+                Dim blockviewhidden As Integer = CType(ViewState("Rights"), DataTable).Select("CMENU_UNIQUEID='ALLOW_TO_VIEW_HIDDEN_RESU'").Count
                 Dtprint.Columns.Add("BmcSlno")
                 Dtprint.Columns.Add("BmcCnt")
                 Dtprint.Columns.Add("BmNo")
@@ -658,14 +650,11 @@ Public Class LabResult_GTTResultEntry
             Dim dt As DataTable
             Dim DtPreAck As DataTable
             Dim BMC_Slno As String = Request("BmcSlno")
-            Dim tab As New Web.UI.WebControls.Table
             DtPreAck = New CAS.Domain.MenuBLL().GetUserMenuData(HttpContext.Current.Session("HoCode"),
                                                                                 HttpContext.Current.Session("UserCode"),
                                                                                 HttpContext.Current.Session("UserName"),
                                                                                 "LR", "S", "")
-            Dim blockviewhidden As Integer
-            blockviewhidden = 0
-            blockviewhidden = DtPreAck.Select("CMENU_UNIQUEID='ALLOW_TO_VIEW_HIDDEN_RESU'").Count
+            Dim blockviewhidden As Integer = DtPreAck.Select("CMENU_UNIQUEID='ALLOW_TO_VIEW_HIDDEN_RESU'").Count
             Dim dtprintview As New DataTable
 
             dtprintview.Columns.Add("BmcSlno")
@@ -678,7 +667,6 @@ Public Class LabResult_GTTResultEntry
             dtprintview.Columns.Add("SMC_SLNO")
 
             Dim DRprintview As DataRow
-            dt = New DataTable
             dt = New Cylaza.Mediware.CAS.Domain.LabResultBLL().GetSelectedResultForTempPrint(BMC_Slno)
 
             For Each dr In dt.Rows
@@ -711,10 +699,8 @@ Public Class LabResult_GTTResultEntry
             Next
 
             If dtprintview.Rows.Count > 0 Then
-                Dim ScreenName As String = ""
-                Dim reportFormat As String = ""
-                reportFormat = "P"
-                ScreenName = "ResultPrintPreview.aspx?Page=ResultPreview"
+                Dim reportFormat As String = "P"
+                Dim ScreenName As String = "ResultPrintPreview.aspx?Page=ResultPreview"
                 ScreenName = ScreenName & "&PrintStat=N&Mode=" & reportFormat
                 Session("PrintData") = dtprintview
                 GenFun.RunScript(Me, "PrintPreview('" + ScreenName + "');", False)

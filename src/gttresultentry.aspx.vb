@@ -184,9 +184,9 @@ Public Class LabResult_GTTResultEntry
                 rptItems.DataBind()
                 Dim Dtmenu As DataTable = (New Cylaza.Mediware.CAS.Domain.MenuBLL).GetUserMenuData(Session("HoCode"), Session("UserCode"), Session("UserName"), "LR", "S", "")
                 If IsNothing(Dtmenu) = False AndAlso Dtmenu.Rows.Count > 0 Then
-                    Dim blockviewhidden As Integer
-                    blockviewhidden = Dtmenu.Select("[CMENU_UNIQUEID]='ALLOW_TO_VIEW_HIDDEN_RESU'").Count
-                    If blockviewhidden > 0 Then
+                    Dim allowviewhidden As Integer
+                    allowviewhidden = Dtmenu.Select("[CMENU_UNIQUEID]='ALLOW_TO_VIEW_HIDDEN_RESU'").Count
+                    If allowviewhidden > 0 Then
                         btnPrint.Disabled = False
                     Else
                         btnPrint.Disabled = True
@@ -437,14 +437,14 @@ Public Class LabResult_GTTResultEntry
 
             Dim ActElapsetime As Integer = 0
             Dim Pdn_Duration As Integer = 0
-            Dim Elapsetime1 As String = ""
-            Dim DtDone As DataTable
-            DtDone = New CAS.Domain.LabResultBLL().GetSmcSlnoFromSampleCollection(BmcSlno, hidpdcode.Value, BmcCnt, Session("HoCode").ToString)
-            If Not IsNothing(DtDone) AndAlso DtDone.Rows.Count > 0 Then
-                DivSampleNo.InnerText = IIf(IsDBNull(DtDone.Rows(0)("SMC_SLNO")) = False, DtDone.Rows(0)("SMC_SLNO"), "")
-                DivSampleTime.InnerText = IIf(IsDBNull(DtDone.Rows(0)("Elapsetime")) = False, DtDone.Rows(0)("Elapsetime"), "")
-                ActElapsetime = IIf(IsDBNull(DtDone.Rows(0)("ActElapsetime")) = False, DtDone.Rows(0)("ActElapsetime"), 0)
-                Pdn_Duration = IIf(IsDBNull(DtDone.Rows(0)("Pdn_Duration")) = False, DtDone.Rows(0)("Pdn_Duration"), 0)
+            Dim PatientAge As String = ""
+            Dim DtSample As DataTable
+            DtSample = New CAS.Domain.LabResultBLL().GetSmcSlnoFromSampleCollection(BmcSlno, hidpdcode.Value, BmcCnt, Session("HoCode").ToString)
+            If Not IsNothing(DtSample) AndAlso DtSample.Rows.Count > 0 Then
+                DivSampleNo.InnerText = IIf(IsDBNull(DtSample.Rows(0)("SMC_SLNO")) = False, DtSample.Rows(0)("SMC_SLNO"), "")
+                DivSampleTime.InnerText = IIf(IsDBNull(DtSample.Rows(0)("Elapsetime")) = False, DtSample.Rows(0)("Elapsetime"), "")
+                ActElapsetime = IIf(IsDBNull(DtSample.Rows(0)("ActElapsetime")) = False, DtSample.Rows(0)("ActElapsetime"), 0)
+                Pdn_Duration = IIf(IsDBNull(DtSample.Rows(0)("Pdn_Duration")) = False, DtSample.Rows(0)("Pdn_Duration"), 0)
                 If Pdn_Duration > 0 Then
                     If Pdn_Duration < ActElapsetime Then
                         DivSampleTime.Style.Add("background-color", "red")
@@ -458,13 +458,13 @@ Public Class LabResult_GTTResultEntry
             End If
 
             If IsDBNull(Dtbilldetails.Rows(0)("PTN_YEARAGE")) = False AndAlso Dtbilldetails.Rows(0)("PTN_YEARAGE") > 0 Then
-                Elapsetime1 = Elapsetime1 & Dtbilldetails.Rows(0)("PTN_YEARAGE").ToString() & "Y "
+                PatientAge = PatientAge & Dtbilldetails.Rows(0)("PTN_YEARAGE").ToString() & "Y "
             End If
             If IsDBNull(Dtbilldetails.Rows(0)("PTN_MONTHAGE")) = False AndAlso Dtbilldetails.Rows(0)("PTN_MONTHAGE") > 0 Then
-                Elapsetime1 = Elapsetime1 & Dtbilldetails.Rows(0)("PTN_MONTHAGE").ToString() & "M "
+                PatientAge = PatientAge & Dtbilldetails.Rows(0)("PTN_MONTHAGE").ToString() & "M "
             End If
             If IsDBNull(Dtbilldetails.Rows(0)("PTN_DAYAGE")) = False AndAlso Dtbilldetails.Rows(0)("PTN_DAYAGE") > 0 Then
-                Elapsetime1 = Elapsetime1 & Dtbilldetails.Rows(0)("PTN_DAYAGE").ToString() & "D"
+                PatientAge = PatientAge & Dtbilldetails.Rows(0)("PTN_DAYAGE").ToString() & "D"
             End If
 
             Dim PatientSex As Object = Dtbilldetails.Rows(0)("PTC_SEX")
@@ -483,7 +483,7 @@ Public Class LabResult_GTTResultEntry
             End Select
 
             DivPatientName.InnerText = PatientName
-            DivPtAge.InnerText = sex & "/" & Elapsetime1
+            DivPtAge.InnerText = sex & "/" & PatientAge
 
             divTime.InnerText = DateTime.Now.ToString("HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture)
 
@@ -544,12 +544,12 @@ Public Class LabResult_GTTResultEntry
                         Savedata.Add(GtClass)
                     Next
                 End With
-                Dim DtList As CAS.Core.LabVerificationCheckDTO = New CAS.Domain.LabResultBLL().SaveGTTResultEntry(Savedata)
-                If DtList.ReturnStatus = "T" Then
+                Dim SaveResult As CAS.Core.LabVerificationCheckDTO = New CAS.Domain.LabResultBLL().SaveGTTResultEntry(Savedata)
+                If SaveResult.ReturnStatus = "T" Then
                     _genFun.RunScript(Me, "ShowError('Info','Data saved successfully')", False)
                     LoadRepeater()
-                ElseIf DtList.ReturnStatus = "C" Then
-                    _genFun.RunScript(Me, "ShowError('Warning','Cannot save the result, " & DtList.ReturnRemark & " is already verified ');", True)
+                ElseIf SaveResult.ReturnStatus = "C" Then
+                    _genFun.RunScript(Me, "ShowError('Warning','Cannot save the result, " & SaveResult.ReturnRemark & " is already verified ');", True)
                 Else
                     _genFun.RunScript(Me, "ShowError('Warning','There is an error')", False)
                 End If
@@ -581,10 +581,10 @@ Public Class LabResult_GTTResultEntry
         Try
             Dim Dtprint As New DataTable
             Dim LabResult As New CAS.Domain.LabResultBLL
-            Dim dt4 As DataTable = LabResult.GetResultVerification("", HttpContext.Current.Session("lbCode"), " and TESTRESULT.PDC_TESTREPTYPE in ('G') and testresult.TSC_PDCODESUB='" & hidpdcode.Value.Trim.Replace("'", "''") & "' and testresult.BMC_CNT='" & Replace(Request("bmcCnt"), "'", "''") & "' ", HttpContext.Current.Session("HoCode"), Request("BmcSlno"), "", False, False, False, "")
-            If dt4.Rows.Count > 0 Then
+            Dim DtResult As DataTable = LabResult.GetResultVerification("", HttpContext.Current.Session("lbCode"), " and TESTRESULT.PDC_TESTREPTYPE in ('G') and testresult.TSC_PDCODESUB='" & hidpdcode.Value.Trim.Replace("'", "''") & "' and testresult.BMC_CNT='" & Replace(Request("bmcCnt"), "'", "''") & "' ", HttpContext.Current.Session("HoCode"), Request("BmcSlno"), "", False, False, False, "")
+            If DtResult.Rows.Count > 0 Then
                 Dim DRresult As DataRow
-                Dim blockviewhidden As Integer = CType(ViewState("Rights"), DataTable).Select("CMENU_UNIQUEID='ALLOW_TO_VIEW_HIDDEN_RESU'").Count
+                Dim allowviewhidden As Integer = CType(ViewState("Rights"), DataTable).Select("CMENU_UNIQUEID='ALLOW_TO_VIEW_HIDDEN_RESU'").Count
                 Dtprint.Columns.Add("BmcSlno")
                 Dtprint.Columns.Add("BmcCnt")
                 Dtprint.Columns.Add("BmNo")
@@ -593,12 +593,12 @@ Public Class LabResult_GTTResultEntry
                 Dtprint.Columns.Add("REPTYPE")
                 Dtprint.Columns.Add("PGCODE")
                 Dtprint.Columns.Add("SMC_SLNO")
-                For Each dr As DataRow In dt4.Rows
+                For Each dr As DataRow In DtResult.Rows
                     DRresult = Dtprint.NewRow()
                     If Not dr("tsc_printed") = "B" Then   '-----------"BLOCK"
                         If dr("tsc_resulthide") = "Y" Then 'if result is hide
 
-                            If blockviewhidden > 0 Then
+                            If allowviewhidden > 0 Then
                                 DRresult("BmcSlno") = dr("BMC_SLNO")
                                 DRresult("BmcCnt") = dr("BMC_CNT")
                                 DRresult("BmNo") = dr("bm_no")
@@ -648,13 +648,13 @@ Public Class LabResult_GTTResultEntry
         Dim GenFun As New GenFunction
         Try
             Dim dt As DataTable
-            Dim DtPreAck As DataTable
+            Dim DtMenuData As DataTable
             Dim BMC_Slno As String = Request("BmcSlno")
-            DtPreAck = New CAS.Domain.MenuBLL().GetUserMenuData(HttpContext.Current.Session("HoCode"),
+            DtMenuData = New CAS.Domain.MenuBLL().GetUserMenuData(HttpContext.Current.Session("HoCode"),
                                                                                 HttpContext.Current.Session("UserCode"),
                                                                                 HttpContext.Current.Session("UserName"),
                                                                                 "LR", "S", "")
-            Dim blockviewhidden As Integer = DtPreAck.Select("CMENU_UNIQUEID='ALLOW_TO_VIEW_HIDDEN_RESU'").Count
+            Dim allowviewhidden As Integer = DtMenuData.Select("CMENU_UNIQUEID='ALLOW_TO_VIEW_HIDDEN_RESU'").Count
             Dim dtprintview As New DataTable
 
             dtprintview.Columns.Add("BmcSlno")
@@ -673,7 +673,7 @@ Public Class LabResult_GTTResultEntry
                 DRprintview = dtprintview.NewRow()
                 If Not dr("tsc_printed") = "B" Then   '-----------"BLOCK"
                     If dr("tsc_resulthideParam") = "Y" Then
-                        If blockviewhidden > 0 Then
+                        If allowviewhidden > 0 Then
                             DRprintview("BmcSlno") = dr("BMC_SLNO")
                             DRprintview("BmcCnt") = dr("BMC_CNT")
                             DRprintview("BmNo") = dr("BM_NO")
